@@ -86,6 +86,28 @@ Module M_Conversion
 
     End Function
 
+    ''' <summary>
+    ''' Connects to s_ServerURL with s_Username and s_Password, then shows the progress dialog, whose background
+    ''' worker converts the selected topics' hyperlinks.
+    ''' </summary>
+    Public Sub StartConversion()
+        Directory.CreateDirectory(s_DefaultTempFolder)
+
+        If bool_ServerIsOffice365 = True Then
+            spClientContext = GetContextObject()
+            spWeb = spClientContext.Web
+            ' ServerRelativeUrl must be loaded before GetFile reads it.
+            spClientContext.Load(spWeb)
+            spClientContext.ExecuteQuery()
+        Else
+            myWebClient.Credentials = New NetworkCredential(s_Username, s_Password)
+        End If
+
+        Dim F_Progress As New F_BGW_ConversionProgress
+        F_Progress.ShowDialog()
+        F_Progress.Dispose()
+    End Sub
+
     Public Function CombineUrl(path1 As String, path2 As String) As String
         ' Joins with exactly one slash: "/sites/a/" and "/Docs" give "/sites/a/Docs".
         Return path1.TrimEnd("/"c) + "/" + path2.TrimStart("/"c)

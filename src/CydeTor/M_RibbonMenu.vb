@@ -106,6 +106,18 @@ Module M_RibbonMenu
         pEnabled = True
     End Sub
 
+    Public Sub c_Settings_Click() Handles c_Settings.Click
+        Dim F_SpaSettings As New F_Settings
+        F_SpaSettings.cbxCheckedOutMarker.Checked = GetCheckedOutMapMarker()
+        F_SpaSettings.cbxCheckedOutBoundary.Checked = GetCheckedOutBoundary()
+
+        If F_SpaSettings.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            SetUseCheckedOutMapMarker(F_SpaSettings.cbxCheckedOutMarker.Checked)
+            SetUseCheckedOutBoundary(F_SpaSettings.cbxCheckedOutBoundary.Checked)
+        End If
+        F_SpaSettings.Dispose()
+    End Sub
+
     Public Sub c_UserGuide_UpdateState(ByRef pEnabled As Boolean, ByRef pChecked As Boolean) Handles c_UserGuide.UpdateState
         pEnabled = True
     End Sub
@@ -263,18 +275,24 @@ Module M_RibbonMenu
                     For Each myCustomProperty In myCustomProperties
                         If myCustomProperty.CustomPropertyName = "Checked Out To" And myCustomProperty.DisplayValue.Length > 0 Then ' Case with a Checked-Out document
                             ' Add the "CheckOut" custom icon to the topic
-                            t_HyperlinkTopic.Icons.AddCustomIcon(f_ImageDirectory() & "\Document_Checked_Out.ico", True)
+                            If GetCheckedOutMapMarker() Then
+                                t_HyperlinkTopic.Icons.AddCustomIcon(f_ImageDirectory() & "\Document_Checked_Out.ico", True)
+                            End If
                             ' Add boundary to the topic to identify it as a checked-out document
-                            Dim t_topic_boundary As Boundary = t_HyperlinkTopic.CreateBoundary
-                            t_topic_boundary.FillColor.SetARGB(125, 255, 255, 150)
-                            t_topic_boundary.LineDashStyle = MmLineDashStyle.mmLineDashStyleLongDash
-                            t_topic_boundary.Shape = MmBoundaryShape.mmBoundaryShapeRectangle
+                            If GetCheckedOutBoundary() Then
+                                Dim t_topic_boundary As Boundary = t_HyperlinkTopic.CreateBoundary
+                                t_topic_boundary.FillColor.SetARGB(125, 255, 255, 150)
+                                t_topic_boundary.LineDashStyle = MmLineDashStyle.mmLineDashStyleLongDash
+                                t_topic_boundary.Shape = MmBoundaryShape.mmBoundaryShapeRectangle
+                            End If
 
                         ElseIf myCustomProperty.CustomPropertyName = "Checked Out To" And myCustomProperty.DisplayValue.Length = 0 And t_HyperlinkTopic.AllIcons.HasCustomIcon(str_CheckedOutDocumentIconSignature) Then
                             ' Removes the Checked Out icon from topics which have been checked back in
                             t_HyperlinkTopic.AllIcons(str_CheckedOutDocumentIconSignature).Delete()
                             ' Removes the boundary from topics which have been checked back in
-                            t_HyperlinkTopic.Boundary.Delete()
+                            If t_HyperlinkTopic.Boundary IsNot Nothing Then
+                                t_HyperlinkTopic.Boundary.Delete()
+                            End If
                         End If
                     Next
 
@@ -336,6 +354,18 @@ Module M_RibbonMenu
         End If
     End Sub
 
+    Public Sub c_SortByPropertyValue_Click() Handles c_SortByPropertyValue.Click
+        Dim F_Sort As New F_SortByProperty
+        F_Sort.rbSortAsc.Checked = GetSortAtoZ()
+        F_Sort.rbSortDesc.Checked = Not GetSortAtoZ()
+
+        If F_Sort.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            SetSortAtoZ(F_Sort.rbSortAsc.Checked)
+            SortByPropertyMain(F_Sort.cbxPropertyList.Text)
+        End If
+        F_Sort.Dispose()
+    End Sub
+
     Public Sub c_FilterByPropertyValue_UpdateState(ByRef pEnabled As Boolean, ByRef pChecked As Boolean) Handles c_FilterByPropertyValue.UpdateState
         If o_OsaMm.Documents(False).Count > 0 Then
             Dim doc As Document = o_OsaMm.ActiveDocument()
@@ -350,6 +380,17 @@ Module M_RibbonMenu
         Else
             pEnabled = False
         End If
+    End Sub
+
+    Public Sub c_FilterByPropertyValue_Click() Handles c_FilterByPropertyValue.Click
+        Dim F_Filter As New F_FilterByProperty
+
+        If F_Filter.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            s_PropertyToFilter = F_Filter.cbxPropertyList.Text
+            s_PropertyToFilterValue = F_Filter.cbxValues.Text
+            FilterByProperty()
+        End If
+        F_Filter.Dispose()
     End Sub
 
     Public Sub DestroyRibbonMenuItems()

@@ -122,10 +122,9 @@ Module M_SortByProperty
 
         Dim arr_Topics_withoutProperty As New ArrayList
 
-        ' Each insert at position 0 goes ahead of the topics inserted before it, so each group
-        ' ends up in the reverse of its list order. For example, A, B, C gives C, B, A. Topics in
-        ' the sync namespace are placed first, and the rest are then inserted ahead of all of
-        ' them.
+        ' Each insert at position 0 moves the topic after the topics inserted before it, so each
+        ' group keeps its list order. For example, A, B, C gives A, B, C. Topics in the sync
+        ' namespace are placed first, and the rest are then placed after all of them.
         For Each currentChildOrderTopic In arr_Topics
             If (currentChildOrderTopic.HasAttributesNamespace(s_MindjetSharePointCustomAttributes)) Then
                 sortTopic.AllSubTopics.Insert(currentChildOrderTopic, 0)

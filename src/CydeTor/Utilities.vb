@@ -116,5 +116,25 @@ Module Utilities
 		f_GetMMLanguage = Commons.MMindManager.MindManagerLanguage
 	End Function
 
+	''' <summary>
+	''' Fills a resource text's placeholders (%AppName%, %AppVersion%, %AppBuild%, %HostName%, %HostEdition%), then
+	''' its {0}-style arguments, if any are given.
+	''' </summary>
+	Friend Function f_Format(ByVal sText As String, ByVal ParamArray oArgs As Object()) As String
+		sText = sText.Replace("%AppName%", My.Resources.T_AppName) _
+			.Replace("%AppVersion%", f_GetAppVersion()) _
+			.Replace("%AppBuild%", f_GetAppBuild()) _
+			.Replace("%HostName%", f_GetHostBase()) _
+			.Replace("%HostEdition%", f_GetTargetHostEdition())
+		If oArgs.Length > 0 Then
+			sText = String.Format(sText, oArgs)
+		End If
+		Return sText
+	End Function
+
+	Friend Sub p_SetToolTip(ByVal oTip As ToolTip, ByVal oControl As Control, ByVal sText As String)
+		oTip.SetToolTip(oControl, sText)
+	End Sub
+
 End Module
 End Namespace
