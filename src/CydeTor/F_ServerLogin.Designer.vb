@@ -62,7 +62,7 @@ Partial Class F_ServerLogin
         Me.Label3.ForeColor = System.Drawing.SystemColors.ControlLightLight
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(286, 25)
-        Me.Label3.Text = "Login to SharePoint Server"
+        Me.Label3.Text = "Enter your SharePoint user name and password"
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Label4

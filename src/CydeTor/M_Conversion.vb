@@ -150,9 +150,10 @@ Module M_Conversion
     End Function
     Public Function FileTypeIncluded(ByRef fileUrl As String) As Boolean
 
-        ' This is a substring match, so ".doc" passes if the list contains ".docx". A name with no
-        ' extension gives "", which always passes.
-        Dim fileExtension As String = Path.GetExtension(fileUrl).ToLower
+        ' The list holds extensions without their dot, such as "html, htm, css". This is a
+        ' substring match, so "doc" passes if the list contains "docx". A name with no extension
+        ' gives "", which always passes.
+        Dim fileExtension As String = Path.GetExtension(fileUrl).TrimStart("."c).ToLower
 
         If GetFileTypes().ToLower.Contains(fileExtension) Then
             Return True
