@@ -33,7 +33,11 @@ Public MustInherit Class AddInTest
     Private ReadOnly _watches As New List(Of Timer) From {_messageWatch}
 
     Protected Sub New()
-        Registry.CurrentUser.DeleteSubKeyTree("Software\Norritro", False)
+        ' Mono caches each registry key that was opened, so each is deleted by its own name.
+        For Each key As String In {CydeTor.SpaRegistrySettingsKey, CydeTor.SpaRegistryServerListKey & "\" & Site.Url,
+                                   CydeTor.SpaRegistryServerListKey, My.Resources.T_RegKeyOptions, "Software\Norritro"}
+            Registry.CurrentUser.DeleteSubKeyTree(key, False)
+        Next
         Map = Host.Documents.Add()
         Documents = Map.CentralTopic.AddSubTopic("Documents")
         AddHandler _messageWatch.Tick,
