@@ -18,6 +18,8 @@ Public MustInherit Class AddInTest
 
     Private Shared ReadOnly TestFolder As String = Path.Combine(Path.GetTempPath(), "spa-tests-" & Process.GetCurrentProcess().Id)
     Protected Shared ReadOnly SiteFolder As String = CreateFolder("site")
+    ''' <summary>Where the tests and the add-in's Images and Resources folders were built.</summary>
+    Protected Shared ReadOnly OutputFolder As String = Path.GetDirectoryName(GetType(AddInTest).Assembly.Location)
     Protected Shared ReadOnly Site As Stubs.SharePointSite = StartSite()
     ''' <summary>What went wrong while a dialog was answered, raised again when the test ends.</summary>
     Private Shared ReadOnly AnswerFailures As New List(Of Exception)

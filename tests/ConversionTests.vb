@@ -38,6 +38,7 @@ Public Class ConversionTests
     End Function
 
     Private Sub AssertConverted()
+        Assert.Equal("", String.Join("|", Messages))
         Assert.Equal("Plan.txt=the plan", AttachmentsOf(Plan))
         Assert.Equal("Budget.csv=item,amount", AttachmentsOf(Budget))
         Assert.Equal("", AttachmentsOf(Home))

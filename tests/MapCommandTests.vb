@@ -149,7 +149,7 @@ Public Class MapCommandTests
         Assert.Equal("SharePoint Accelerator User Guide", Host.ActiveDocument.CentralTopic.Text)
         Assert.Equal(2, Host.Documents.Count)
 
-        Dim guide As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources", "SharePoint Accelerator User Guide.mmap")
+        Dim guide As String = Path.Combine(OutputFolder, "Resources", "SharePoint Accelerator User Guide.mmap")
         File.Move(guide, guide & ".away")
         Try
             Assert.True(Click("c_UserGuide"))

@@ -7,7 +7,7 @@ Imports Xunit
 Public Class StartTests
     Inherits AddInTest
 
-    Private Shared ReadOnly ImagesFolder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Images")
+    Private Shared ReadOnly ImagesFolder As String = Path.Combine(OutputFolder, "Images")
 
     <Fact>
     Public Sub Load_WritesDefaultSettingsAndAddsTheRibbonItems_AndUnloadReleasesThem()
