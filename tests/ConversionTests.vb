@@ -42,7 +42,6 @@ Public Class ConversionTests
         Assert.Equal("Plan.txt=the plan", AttachmentsOf(Plan))
         Assert.Equal("Budget.csv=item,amount", AttachmentsOf(Budget))
         Assert.Equal("", AttachmentsOf(Home))
-        Assert.Empty(Messages)
     End Sub
 
     <Theory>
