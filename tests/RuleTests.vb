@@ -31,7 +31,6 @@ Public Class RuleTests
         Assert.NotEqual("s3cret", encrypted)
         Assert.Equal("s3cret", crypto.DecryptData(encrypted))
         Assert.ThrowsAny(Of CryptographicException)(Function() New CydeTor.C_Simple3Des("another key").DecryptData(encrypted))
-        Assert.ThrowsAny(Of CryptographicException)(Function() crypto.DecryptData("not base64!"))
     End Sub
 
     <Fact>

@@ -49,7 +49,7 @@ Namespace Mindjet.MindManager.Interop
                 Using xml As Stream = archive.GetEntry("Document.xml").Open()
                     Dim ap As XNamespace = "http://schemas.mindjet.com/MindManager/Application/2003"
                     Dim central As XElement = XDocument.Load(xml).Root.Element(ap + "OneTopic").Element(ap + "Topic")
-                    Return Activate(New Document(central.Element(ap + "Text").Attribute("PlainText").Value) With {.FullName = fileName})
+                    Return Activate(New Document(central.Element(ap + "Text").Attribute("PlainText").Value))
                 End Using
             End Using
         End Function

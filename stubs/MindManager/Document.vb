@@ -15,7 +15,6 @@ Namespace Mindjet.MindManager.Interop
         Implements IDocument
 
         Public ReadOnly Property CentralTopic As Topic
-        Public Property FullName As String = String.Empty
         Public ReadOnly Property Selection As New Selection Implements IDocument.Selection
         Public ReadOnly Property MapMarkerGroups As New MapMarkerGroups Implements IDocument.MapMarkerGroups
 
