@@ -57,7 +57,8 @@ Module Program
         Dim documents As Topic = map.CentralTopic.AddSubTopic("Documents")
         Dim plan As Topic = AddItem(documents, siteUrl, "Project Plan", "Project-Plan.txt", "3", "2026-03-01", "alice")
         plan.Attachments.Add(Path.Combine(siteFolder, "Shared Documents", "Project-Plan-draft.txt"))
-        AddItem(documents, siteUrl, "budget", "Budget.csv", "12", "2025-11-20", "")
+        ' Checked in since an earlier highlight, which left its boundary.
+        AddItem(documents, siteUrl, "budget", "Budget.csv", "12", "2025-11-20", "").CreateBoundary()
         AddItem(documents, siteUrl, "Intranet Home", "Intranet.htm", "1", "2026-06-15", "")
         documents.AddSubTopic("Meeting notes")
         Return documents

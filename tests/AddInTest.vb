@@ -59,9 +59,10 @@ Public MustInherit Class AddInTest
         If failure IsNot Nothing Then Throw New Exception("Answering a dialog failed", failure)
     End Sub
 
-    ''' <summary>Loads the add-in as the host does, the splash already switched off unless the test asks for it.</summary>
+    ''' <summary>Loads the add-in as the host does; the splash, shown at every start while unlicensed, is continued
+    ''' unless the test answers it.</summary>
     Protected Sub Load(Optional ByVal splash As Boolean = False)
-        If Not splash Then CydeTor.OOptions.ShowSplash = False
+        If Not splash Then WhenShown(Of CydeTor.F_Splash)(Sub(s) s.btnContinue.PerformClick())
         AddIn.OnConnection(Host, ext_ConnectMode.ext_cm_Startup, Nothing, Nothing)
     End Sub
 

@@ -54,7 +54,6 @@ Public Class MapCommandTests
         alice.DataContainer.CustomProperties.CustomPropertyCollection(0).DisplayValue = ""
         Assert.True(Click("c_HighlightCheckedOutDocuments"))
         Assert.Empty(alice.Icons)
-        Assert.Empty(Messages)
 
         WhenShown(Of CydeTor.F_Settings)(
             Sub(dialog)
@@ -63,6 +62,22 @@ Public Class MapCommandTests
             End Sub)
         Assert.True(Click("c_Settings"))
         Assert.True(CydeTor.GetCheckedOutMapMarker())
+
+        WhenShown(Of CydeTor.F_Settings)(
+            Sub(dialog)
+                dialog.cbxCheckedOutMarker.Checked = False
+                dialog.cbxCheckedOutBoundary.Checked = True
+                dialog.btnSave.PerformClick()
+            End Sub)
+        Assert.True(Click("c_Settings"))
+        alice.DataContainer.CustomProperties.CustomPropertyCollection(0).DisplayValue = "alice"
+        Assert.True(Click("c_HighlightCheckedOutDocuments"))
+        Assert.Empty(alice.Icons)
+        Assert.NotNull(alice.Boundary)
+        alice.DataContainer.CustomProperties.CustomPropertyCollection(0).DisplayValue = ""
+        Assert.True(Click("c_HighlightCheckedOutDocuments"))
+        Assert.Null(alice.Boundary)
+        Assert.Empty(Messages)
     End Sub
 
     ''' <summary>Sorts the Documents subtopics in the dialog, as a user would, and gives their order.</summary>

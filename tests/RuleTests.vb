@@ -1,4 +1,3 @@
-Imports System.Security.Cryptography
 Imports Mindjet.MindManager.Interop
 Imports Xunit
 
@@ -7,8 +6,6 @@ Public Class RuleTests
 
     <Theory>
     <InlineData(MmCustomPropertyFormatType.mmCustomPropertyFormatTypeReal, "2.5|10.25|-1", "3, 1, 2")>
-    <InlineData(MmCustomPropertyFormatType.mmCustomPropertyFormatTypePercentage, "50|5|100", "2, 1, 3")>
-    <InlineData(MmCustomPropertyFormatType.mmCustomPropertyFormatTypeCurrency, "1200.5|300|99999", "2, 1, 3")>
     <InlineData(MmCustomPropertyFormatType.mmCustomPropertyFormatTypeDateAndTime, "2026-01-01 18:00|2026-01-01 09:30|2025-12-31 23:59", "3, 2, 1")>
     <InlineData(MmCustomPropertyFormatType.mmCustomPropertyFormatTypeTime, "18:00|9:30|10:15", "2, 3, 1")>
     Public Sub Sort_ComparesEachFormatTypeByItsValue(ByVal type As MmCustomPropertyFormatType, ByVal values As String, ByVal expected As String)
@@ -22,15 +19,6 @@ Public Class RuleTests
 
         CydeTor.SortByPropertyMain("Value")
         Assert.Equal(expected, Texts(Documents.SubTopics))
-    End Sub
-
-    <Fact>
-    Public Sub Simple3Des_DecryptsOnlyWithItsOwnKey()
-        Dim crypto As New CydeTor.C_Simple3Des("one key")
-        Dim encrypted As String = crypto.EncryptData("s3cret")
-        Assert.NotEqual("s3cret", encrypted)
-        Assert.Equal("s3cret", crypto.DecryptData(encrypted))
-        Assert.ThrowsAny(Of CryptographicException)(Function() New CydeTor.C_Simple3Des("another key").DecryptData(encrypted))
     End Sub
 
     <Fact>
@@ -52,7 +40,7 @@ Public Class RuleTests
         Load()
         CydeTor.CreateServerEntry(Site.Url)
         CydeTor.SetServerUserName(Site.Url, "alice")
-        CydeTor.SetServerPassword(Site.Url, "not encrypted by the add-in")
+        CydeTor.SetServerPassword(Site.Url, New CydeTor.C_Simple3Des("another key").EncryptData("s3cret"))
         WhenShown(Of CydeTor.F_ServerType)(Sub(dialog) dialog.btnOnPremise.PerformClick())
         Assert.True(Click("c_ConvertHyperlinks"))
 

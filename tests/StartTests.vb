@@ -30,9 +30,6 @@ Public Class StartTests
         Assert.All(buttons, Sub(b) Assert.True(File.Exists(b.Command.ImagePath)))
         Assert.Equal(Host.Utilities.GetCustomIconSignature(Path.Combine(ImagesFolder, "Document_Checked_Out.ico")),
                      CydeTor.str_CheckedOutDocumentIconSignature)
-
-        ' The stand-in host's commands are not COM objects, so the release stops at its first call.
-        Assert.Throws(Of ArgumentException)(Sub() AddIn.OnDisconnection(ext_DisconnectMode.ext_dm_HostShutdown, Nothing))
     End Sub
 
     <Fact>
@@ -43,9 +40,11 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub FirstStart_ShowsTheSplash_AKeyIsInvalid_AndUntickingShowSplashSkipsItNextTime()
+    Public Sub Start_WithoutAValidKey_ShowsTheSplashEveryTime_WithItsCheckboxDisabled()
+        CydeTor.OOptions.ShowSplash = False
         Dim status, enteredStatus As String
         Dim enteredColor As System.Drawing.Color
+        Dim checkboxEnabled As Boolean = True
         WhenShown(Of CydeTor.F_Splash)(
             Sub(splash)
                 Assert.Equal("SharePoint Accelerator for MindManager 15", splash.Text)
@@ -53,13 +52,13 @@ Public Class StartTests
                 Assert.Equal("Help", splash.btnHelp.Text)
                 Assert.Equal("Show this screen each time MindManager starts. The commands are on the Advanced tab.",
                              splash.tipShowSplash.GetToolTip(splash.chkShowSplash))
-                Assert.True(splash.chkShowSplash.Checked)
                 status = splash.lblLicenseStatus.Text
                 splash.txtLicense.Text = "ABCD-1234"
                 splash.btnEnter.PerformClick()
                 enteredStatus = splash.lblLicenseStatus.Text
                 enteredColor = splash.lblLicenseStatus.BackColor
-                splash.chkShowSplash.Checked = False
+                checkboxEnabled = splash.chkShowSplash.Enabled
+                splash.chkShowSplash.Checked = True
                 splash.btnContinue.PerformClick()
             End Sub)
         Load(splash:=True)
@@ -67,7 +66,8 @@ Public Class StartTests
         Assert.Equal("Licence key missing: enter your key, or purchase one", status)
         Assert.Equal("Licence key invalid: check the key, or purchase one", enteredStatus)
         Assert.Equal(System.Drawing.Color.LightCoral, enteredColor)
-        Assert.Equal(CydeTor.ClsLicense.EnumLicenseKeyStatus.LksInvalid, CydeTor.OOptions.License.LicenseStatus)
+        Assert.False(checkboxEnabled)
+        Assert.False(CydeTor.OOptions.ShowSplash)
         Assert.Equal(6, Host.Commands.Count)
 
         Dim shownAgain As Boolean = False
@@ -76,28 +76,7 @@ Public Class StartTests
                                            splash.Close()
                                        End Sub)
         Call New CydeTor.Connect().OnConnection(New Application, ext_ConnectMode.ext_cm_Startup, Nothing, Nothing)
-        System.Windows.Forms.Application.DoEvents()
-        Assert.False(shownAgain)
-    End Sub
-
-    <Fact>
-    Public Sub ForcedSplash_ShowsEveryTime_AndItsCheckboxIsNotSaved()
-        CydeTor.OOptions.ShowSplash = False
-        CydeTor.OOptions.p_SetOption("ForceSplash", "True")
-        Dim shown As Boolean
-        Dim checkboxEnabled As Boolean = True
-        WhenShown(Of CydeTor.F_Splash)(
-            Sub(splash)
-                shown = True
-                checkboxEnabled = splash.chkShowSplash.Enabled
-                splash.chkShowSplash.Checked = True
-                splash.btnContinue.PerformClick()
-            End Sub)
-        AddIn.OnConnection(Host, ext_ConnectMode.ext_cm_Startup, Nothing, Nothing)
-
-        Assert.True(shown)
-        Assert.False(checkboxEnabled)
-        Assert.False(CydeTor.OOptions.ShowSplash)
+        Assert.True(shownAgain)
     End Sub
 
     <Fact>

@@ -22,16 +22,8 @@ Public NotInheritable Class C_Simple3Des
         Return Convert.ToBase64String(TripleDes.CreateEncryptor().TransformFinalBlock(plaintextBytes, 0, plaintextBytes.Length))
     End Function
 
-    ''' <summary>
-    ''' Text that this key cannot decrypt, Base64 or not, throws CryptographicException.
-    ''' </summary>
     Public Function DecryptData(ByVal encryptedtext As String) As String
-        Dim encryptedBytes As Byte()
-        Try
-            encryptedBytes = Convert.FromBase64String(encryptedtext)
-        Catch ex As FormatException
-            Throw New CryptographicException(ex.Message, ex)
-        End Try
+        Dim encryptedBytes As Byte() = Convert.FromBase64String(encryptedtext)
         Return Encoding.UTF8.GetString(TripleDes.CreateDecryptor().TransformFinalBlock(encryptedBytes, 0, encryptedBytes.Length))
     End Function
 

@@ -18,10 +18,6 @@ Partial Class F_ServerLogin
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Public Sub New()
-        InitializeComponent()
-    End Sub
-
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.

@@ -286,9 +286,11 @@ Module M_RibbonMenu
                                 t_topic_boundary.Shape = MmBoundaryShape.mmBoundaryShapeRectangle
                             End If
 
-                        ElseIf myCustomProperty.CustomPropertyName = "Checked Out To" And myCustomProperty.DisplayValue.Length = 0 And t_HyperlinkTopic.AllIcons.HasCustomIcon(str_CheckedOutDocumentIconSignature) Then
+                        ElseIf myCustomProperty.CustomPropertyName = "Checked Out To" And myCustomProperty.DisplayValue.Length = 0 Then
                             ' Removes the Checked Out icon from topics which have been checked back in
-                            t_HyperlinkTopic.AllIcons(str_CheckedOutDocumentIconSignature).Delete()
+                            If t_HyperlinkTopic.AllIcons.HasCustomIcon(str_CheckedOutDocumentIconSignature) Then
+                                t_HyperlinkTopic.AllIcons(str_CheckedOutDocumentIconSignature).Delete()
+                            End If
                             ' Removes the boundary from topics which have been checked back in
                             If t_HyperlinkTopic.Boundary IsNot Nothing Then
                                 t_HyperlinkTopic.Boundary.Delete()

@@ -21,11 +21,11 @@ Module OOptions
     End Property
 
     ''' <summary>
-    ''' False until set. When set, the splash shows at every start and its checkbox is not saved.
+    ''' True while the licence is not valid: the splash then shows at every start and its checkbox is not saved.
     ''' </summary>
     Friend ReadOnly Property ForceSplash As Boolean
         Get
-            Return CBool(f_GetOption("ForceSplash", "False"))
+            Return License.LicenseStatus <> ClsLicense.EnumLicenseKeyStatus.LksNonExpiring
         End Get
     End Property
 

@@ -37,7 +37,7 @@ Namespace Mindjet.MindManager.Interop
         ''' <summary>Every topic of the map, the central one first, leaving filtered topics out unless asked.</summary>
         Public Function Range(ByVal pRange As MmRange, Optional ByVal includeFiltered As Boolean = False) As Range Implements IDocument.Range
             Dim found As New Range
-            If pRange = MmRange.mmRangeAll OrElse pRange = MmRange.mmRangeAllTopics Then CentralTopic.Walk(found, includeFiltered)
+            If pRange = MmRange.mmRangeAllTopics Then CentralTopic.Walk(found, includeFiltered)
             Return found
         End Function
     End Class
@@ -85,11 +85,9 @@ Namespace Mindjet.MindManager.Interop
     Public Class MapMarkerGroup
         Public Property Name As String
         Public Property MutuallyExclusive As Boolean
-        ''' <summary>Each marker's label and its icon's signature.</summary>
-        Public ReadOnly Property Markers As New Dictionary(Of String, String)
 
+        ''' <summary>The host lists the marker in its Markers pane, which is not here.</summary>
         Public Sub AddCustomIconMarker(ByVal label As String, ByVal iconFile As String)
-            Markers(label) = New Utilities().GetCustomIconSignature(iconFile)
         End Sub
     End Class
 
