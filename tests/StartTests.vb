@@ -10,7 +10,7 @@ Public Class StartTests
     Private Shared ReadOnly ImagesFolder As String = Path.Combine(OutputFolder, "Images")
 
     <Fact>
-    Public Sub Load_WritesDefaultSettingsAndAddsTheRibbonItems_AndUnloadReleasesThem()
+    Public Sub Load_WritesDefaultSettingsAndAddsTheRibbonItems()
         Load()
 
         Dim settings As RegistryKey = Registry.CurrentUser.OpenSubKey(CydeTor.SpaRegistrySettingsKey)
