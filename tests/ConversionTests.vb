@@ -103,15 +103,21 @@ Public Class ConversionTests
         Assert.False(Host.Commands("c_ConvertHyperlinks").IsEnabled())
     End Sub
 
-    <Fact>
-    Public Sub Convert_AMissingFile_ReportsAConnectionProblem()
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub Convert_AMissingFile_ReportsAConnectionProblem_AndAttachesNothingForIt(ByVal online As Boolean)
         Budget.Hyperlinks(0).Address = Site.Url & "/Missing.txt"
-        AnswerServerType(False)
+        Dim earlierDownload As String = Path.Combine(Directory.CreateDirectory(CydeTor.s_DefaultTempFolder).FullName, "Missing.txt")
+        File.WriteAllText(earlierDownload, "removed from the site since")
+        AnswerServerType(online)
         AnswerLogin(New List(Of String))
         Assert.True(Click("c_ConvertHyperlinks"))
+        File.Delete(earlierDownload)
 
-        Assert.Equal({"SharePoint Accelerator Connection Error!"}, Messages)
+        Assert.Equal("SharePoint Accelerator Connection Error!", Messages.Last())
         Assert.Equal("Plan.txt=the plan", AttachmentsOf(Plan))
+        Assert.Equal("", AttachmentsOf(Budget))
     End Sub
 
 End Class

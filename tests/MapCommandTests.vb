@@ -97,7 +97,7 @@ Public Class MapCommandTests
     End Function
 
     <Fact>
-    Public Sub Sort_OrdersSubtopicsByTextNumberAndDate_SharePointTopicsFirst()
+    Public Sub Sort_OrdersSubtopicsByTextNumberAndDate_OtherTopicsFirst()
         Documents.AddSubTopic("Not synced")
         AddItem("B", Nothing, Prop("Title", "beta", Text), Prop("Size", "10", Number), Prop("Due", "2026-01-05", [Date]))
         AddItem("No props", Nothing)
@@ -106,11 +106,23 @@ Public Class MapCommandTests
         Map.Selection.Add(Documents)
         Load()
 
-        Assert.Equal("A, B, C, No props, Not synced", Sort("Title", ascending:=True))
-        Assert.Equal("A, B, C, No props, Not synced", Sort("Size", ascending:=True))
-        Assert.Equal("No props, C, B, A, Not synced", Sort("Size", ascending:=False))
+        Assert.Equal("Not synced, A, B, C, No props", Sort("Title", ascending:=True))
+        Assert.Equal("Not synced, A, B, C, No props", Sort("Size", ascending:=True))
+        Assert.Equal("Not synced, No props, C, B, A", Sort("Size", ascending:=False))
         Assert.False(CydeTor.GetSortAtoZ())
-        Assert.Equal("C, B, A, No props, Not synced", Sort("Due", ascending:=True))
+        Assert.Equal("Not synced, C, B, A, No props", Sort("Due", ascending:=True))
+
+        ' Where dates are written in another calendar and language, a missing date still goes last.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ar-SA")
+        Try
+            For Each due As CustomProperty In Documents.SubTopics.Cast(Of Topic)().SelectMany(Function(t) t.DataContainer.CustomProperties.CustomPropertyCollection).Where(Function(p) p.CustomPropertyName = "Due")
+                due.DisplayValue = Date.Parse(due.DisplayValue, Globalization.CultureInfo.InvariantCulture).ToShortDateString()
+            Next
+            Assert.Equal("Not synced, C, B, A, No props", Sort("Due", ascending:=True))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Assert.Empty(Messages)
     End Sub
 
@@ -186,6 +198,7 @@ Public Class MapCommandTests
         Assert.True(Host.Commands("c_UserGuide").IsEnabled())
 
         Host.Documents.Add(Map)
+        Assert.False(Host.Commands("c_SortByPropertyValue").IsEnabled())
         Map.Selection.Add(Documents)
         Documents.AddSubTopic("Not synced")
         Assert.False(Host.Commands("c_HighlightCheckedOutDocuments").IsEnabled())

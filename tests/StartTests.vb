@@ -33,6 +33,15 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub AddInFolder_WithSpacesAndAccents_HoldsTheImagesAndResources()
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "spa tésts " & Process.GetCurrentProcess().Id)).FullName
+        File.Copy(GetType(AddInTest).Assembly.Location, Path.Combine(folder, "Tests.dll"), True)
+        Dim functions As Type = Reflection.Assembly.LoadFile(Path.Combine(folder, "Tests.dll")).GetType("CydeTor.M_Functions")
+        Assert.Equal(Path.Combine(folder, "Images"), functions.GetMethod("f_ImageDirectory").Invoke(Nothing, Nothing))
+        Assert.Equal(Path.Combine(folder, "Resources"), functions.GetMethod("f_ResourceDirectory").Invoke(Nothing, Nothing))
+    End Sub
+
+    <Fact>
     Public Sub Load_KeepsTheUsersOwnSettings()
         Registry.CurrentUser.CreateSubKey(CydeTor.SpaRegistrySettingsKey).SetValue("FileTypes", "PDF, htm")
         Load()

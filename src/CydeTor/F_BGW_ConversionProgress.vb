@@ -18,19 +18,24 @@ Public Class F_BGW_ConversionProgress
 		If tSelectionTopics.Count > 0 Then
 			For Each objTopic In tSelectionTopics
 				If objTopic.Hyperlinks.Count > 0 Then
-					With objTopic.Hyperlink
-						If M_Conversion.FileTypeIncluded(.Address) = False Then
-							' The filter tests the topic's Hyperlink address, not each link, so
-							' all of a topic's links are counted or skipped together.
-							HL_Count = HL_Count + objTopic.Hyperlinks.Count
-						End If
-					End With
+					For Each hlink As Mindjet.MindManager.Interop.Hyperlink In objTopic.Hyperlinks
+						With hlink
+							If M_Conversion.FileTypeIncluded(.Address) = False Then
+								' Each link is counted on its own file type.
+								HL_Count = HL_Count + 1
+							End If
+						End With
+					Next
 				End If
 			Next
-			ProgressBarAdv1.Value = 0
 			' With no qualifying links, Maximum is 0 and no increments follow.
-			ProgressBarAdv1.Maximum = HL_Count
+			BackgroundWorker1.ReportProgress(0, HL_Count)
 			For Each objTopic In tSelectionTopics
+				' Closing the form stops the work before the next topic is changed.
+				If BackgroundWorker1.CancellationPending Then
+					e.Cancel = True
+					Exit Sub
+				End If
 				If objTopic.Hyperlinks.Count > 0 Then
 					'Clear any existing attachments
 					If objTopic.Attachments.Count > 0 Then
@@ -41,10 +46,10 @@ Public Class F_BGW_ConversionProgress
 							objTopic.Attachments.Remove(1)
 						Next
 					End If
-					Label1.Text = "Processing: " & objTopic.Text
+					BackgroundWorker1.ReportProgress(0, "Processing: " & objTopic.Text)
 					For Each hlink As Mindjet.MindManager.Interop.Hyperlink In objTopic.Hyperlinks
-						With objTopic.Hyperlink
-							' This uses the same topic-level test as the counting loop, so
+						With hlink
+							' This uses the same link-level test as the counting loop, so
 							' increments here match the Maximum set above.
 							If M_Conversion.FileTypeIncluded(.Address) = False Then
 								'CREATE A VARIABLE FOR THE fileUrl
@@ -54,27 +59,27 @@ Public Class F_BGW_ConversionProgress
 									' leave the file at filePath for the shared Add below.
 									If bool_ServerIsOffice365 = True Then
 										Try
-											' Download errors are swallowed here and below, so the
-											' outer Catch is reached from Attachments.Add or
-											' Increment rather than from a failed download.
+											' Download errors are passed on here and below, so the
+											' outer Catch is reached from a failed download too.
 											DownloadFile(fileUrl)
 
 										Catch ex_Office365 As Exception
+											Throw
 										End Try
 									ElseIf bool_ServerIsOffice365 = False Then
 										Try
 											DownloadOnPremiseFile(fileUrl)
 										Catch ex_OnPremise As Exception
-
+											Throw
 										End Try
 									End If
 									'ADDING THE FILE TO ATTACHMENTS IS THE SAME FOR BOTH ON PREM AND OFFICE365.
 									objTopic.Attachments.Add(filePath)
-									ProgressBarAdv1.Increment()
+									BackgroundWorker1.ReportProgress(0)
 								Catch ex As Exception
 									If MsgBox("There was a problem connecting to the SharePoint server!" & vbNewLine & "Please check the Topics in the selection belong to the correct SharePoint server type (On-premise/Office 365) and try again.", vbSystemModal, "SharePoint Accelerator Connection Error!") = vbOK Then
 									End If
-									Me.DialogResult = Windows.Forms.DialogResult.Cancel
+									e.Cancel = True
 									Exit Sub
 								End Try
 							End If
@@ -87,7 +92,7 @@ Public Class F_BGW_ConversionProgress
 
 			Next
 		Else
-			Me.DialogResult = Windows.Forms.DialogResult.Cancel
+			e.Cancel = True
 			Exit Sub
 		End If
 	End Sub
@@ -100,7 +105,30 @@ Public Class F_BGW_ConversionProgress
 	''' <param name="sender">The object which fired the event (Background Worker)</param>
 	''' <param name="e">The arguments accompanying the event.</param>
 	Private Sub bgw_Completed(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
-		Me.DialogResult = Windows.Forms.DialogResult.OK
+		If e.Cancelled OrElse e.Error IsNot Nothing Then
+			Me.DialogResult = Windows.Forms.DialogResult.Cancel
+		Else
+			Me.DialogResult = Windows.Forms.DialogResult.OK
+		End If
+	End Sub
+#End Region
+
+#Region "SUB the 'ProgressChanged' event handler on the BackgroundWorker1.ProgressChanged event."
+	''' <summary>
+	''' Shows the worker's progress on the form's own thread: a count starts the bar with that maximum, a text goes to
+	''' the label, and no state moves the bar on by one.
+	''' </summary>
+	''' <param name="sender">The object which fired the event (Background Worker)</param>
+	''' <param name="e">The arguments accompanying the event.</param>
+	Private Sub bgw_ProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
+		If TypeOf e.UserState Is Integer Then
+			ProgressBarAdv1.Value = 0
+			ProgressBarAdv1.Maximum = CInt(e.UserState)
+		ElseIf TypeOf e.UserState Is String Then
+			Label1.Text = CStr(e.UserState)
+		Else
+			ProgressBarAdv1.Increment()
+		End If
 	End Sub
 #End Region
 
@@ -130,7 +158,13 @@ Public Class F_BGW_ConversionProgress
 
 		' Add any initialization after the InitializeComponent() call.
 		BackgroundWorker1.WorkerSupportsCancellation = True
-		' The worker starts in the constructor, so DoWork can begin before the form is shown.
+		BackgroundWorker1.WorkerReportsProgress = True
+	End Sub
+
+	''' <summary>
+	''' The worker starts once the form is shown, so its handle exists for the progress reports.
+	''' </summary>
+	Private Sub F_BGW_ConversionProgress_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 		If BackgroundWorker1.IsBusy <> True Then
 			' Start the asynchronous operation.
 			BackgroundWorker1.RunWorkerAsync()

@@ -40,7 +40,7 @@ Public Class F_FilterByProperty
             For Each o_Topic As Mindjet.MindManager.Interop.Topic In .Range(Mindjet.MindManager.Interop.MmRange.mmRangeAllTopics, False)
                 ' Only topics that carry the SharePoint attribute namespace and hold custom
                 ' properties are kept. PopulateValues reads values from this same list.
-                If o_Topic.HasAttributesNamespace(M_Variables.s_MindjetSharePointCustomAttributes) And o_Topic.DataContainer.DataContainerType = Mindjet.MindManager.Interop.MmDataContainerType.mmDataContainerTypeCustomProperties Then
+                If o_Topic.HasAttributesNamespace(M_Variables.s_MindjetSharePointCustomAttributes) AndAlso o_Topic.DataContainer.DataContainerType = Mindjet.MindManager.Interop.MmDataContainerType.mmDataContainerTypeCustomProperties Then
                     ary_MatchedTopics.Add(o_Topic)
                     For Each o_CurrTopicCustomProperty In o_Topic.DataContainer.CustomProperties.CustomPropertyCollection
                         If cbxPropertyList.Items.Contains(o_CurrTopicCustomProperty.CustomPropertyName) = False Then

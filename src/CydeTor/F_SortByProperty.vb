@@ -18,7 +18,7 @@ Public Class F_SortByProperty
         Dim osaTopic As Topic = osaActiveDoc.Selection.PrimaryTopic
         For Each mySubTopic As Topic In osaTopic.SubTopics(False)
             If (mySubTopic.HasAttributesNamespace(M_Variables.s_MindjetSharePointCustomAttributes) _
-                       And mySubTopic.DataContainer.DataContainerType = MmDataContainerType.mmDataContainerTypeCustomProperties) Then
+                       AndAlso mySubTopic.DataContainer.DataContainerType = MmDataContainerType.mmDataContainerTypeCustomProperties) Then
                 For Each orderProperty As CustomProperty In mySubTopic.DataContainer.CustomProperties.CustomPropertyCollection
                     ' A property shared by several subtopics is listed once.
                     If Not cbxPropertyList.Items.Contains(orderProperty.CustomPropertyName) Then

@@ -181,14 +181,13 @@ Module M_CompareProperties
                             If [Property].CustomPropertyName = s_Property Then
                                 xDate = [Property].DisplayValue() : Exit For
                             Else
-                                ' The month name is parsed with the current culture. The resulting
-                                ' date sorts after any earlier date. An empty collection leaves
-                                ' Date.MinValue, which sorts first.
-                                xDate = Date.Parse("01 January 2200")
+                                ' The placeholder date sorts after any earlier date. An empty
+                                ' collection leaves Date.MinValue, which sorts first.
+                                xDate = New Date(2200, 1, 1)
                             End If
                         Next
                     Else
-                        xDate = Date.Parse("01 January 2200")
+                        xDate = New Date(2200, 1, 1)
                     End If
 
                     If yTopic.DataContainer.DataContainerType = MmDataContainerType.mmDataContainerTypeCustomProperties Then
@@ -196,11 +195,11 @@ Module M_CompareProperties
                             If [Property].CustomPropertyName = s_Property Then
                                 yDate = [Property].DisplayValue() : Exit For
                             Else
-                                yDate = Date.Parse("01 January 2200")
+                                yDate = New Date(2200, 1, 1)
                             End If
                         Next
                     Else
-                        yDate = Date.Parse("01 January 2200")
+                        yDate = New Date(2200, 1, 1)
                     End If
 
                     Dim CompareValue As Integer
@@ -219,11 +218,11 @@ Module M_CompareProperties
                                 ' day also takes part in the order.
                                 xDateTime = [Property].DisplayValue() : Exit For
                             Else
-                                xDateTime = Date.Parse("01 January 2200")
+                                xDateTime = New Date(2200, 1, 1)
                             End If
                         Next
                     Else
-                        xDateTime = Date.Parse("01 January 2200")
+                        xDateTime = New Date(2200, 1, 1)
                     End If
 
                     If yTopic.DataContainer.DataContainerType = MmDataContainerType.mmDataContainerTypeCustomProperties Then
@@ -231,11 +230,11 @@ Module M_CompareProperties
                             If [Property].CustomPropertyName = s_Property Then
                                 yDateTime = [Property].DisplayValue() : Exit For
                             Else
-                                yDateTime = Date.Parse("01 January 2200")
+                                yDateTime = New Date(2200, 1, 1)
                             End If
                         Next
                     Else
-                        yDateTime = Date.Parse("01 January 2200")
+                        yDateTime = New Date(2200, 1, 1)
                     End If
 
                     Dim CompareValue As Integer
@@ -255,11 +254,11 @@ Module M_CompareProperties
                                 ' far-off year puts missing times last.
                                 xTime = [Property].DisplayValue() : Exit For
                             Else
-                                xTime = Date.Parse("01 January 2200")
+                                xTime = New Date(2200, 1, 1)
                             End If
                         Next
                     Else
-                        xTime = Date.Parse("01 January 2200")
+                        xTime = New Date(2200, 1, 1)
                     End If
 
                     If yTopic.DataContainer.DataContainerType = MmDataContainerType.mmDataContainerTypeCustomProperties Then
@@ -267,11 +266,11 @@ Module M_CompareProperties
                             If [Property].CustomPropertyName = s_Property Then
                                 yTime = [Property].DisplayValue() : Exit For
                             Else
-                                yTime = Date.Parse("01 January 2200")
+                                yTime = New Date(2200, 1, 1)
                             End If
                         Next
                     Else
-                        yTime = Date.Parse("01 January 2200")
+                        yTime = New Date(2200, 1, 1)
                     End If
 
                     Dim CompareValue As Integer

@@ -28,7 +28,7 @@ Module M_Conversion
 
     ''' <summary>
     ''' Writes the file under s_DefaultTempFolder and records its path in filePath. "%20" becomes a
-    ''' space, so "My%20File.docx" is saved as "My File.docx". Errors are swallowed.
+    ''' space, so "My%20File.docx" is saved as "My File.docx". Errors are passed on to the caller.
     ''' </summary>
     Public Sub DownloadFile(ByRef fileUrl As String)
         Try
@@ -45,6 +45,7 @@ Module M_Conversion
                 End Using
             End Using
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -57,6 +58,7 @@ Module M_Conversion
             myWebClient.DownloadFile(fileUrl, filePath)
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -82,7 +84,9 @@ Module M_Conversion
             Exit Function
         End Try
 
-        Return ReadFully(streamResult.Value)
+        Using serverStream As Stream = streamResult.Value
+            Return ReadFully(serverStream)
+        End Using
 
     End Function
 
@@ -150,12 +154,12 @@ Module M_Conversion
     End Function
     Public Function FileTypeIncluded(ByRef fileUrl As String) As Boolean
 
-        ' The list holds extensions without their dot, such as "html, htm, css". This is a
-        ' substring match, so "doc" passes if the list contains "docx". A name with no extension
+        ' The list holds extensions without their dot, such as "html, htm, css". Each is matched
+        ' whole, so "doc" does not pass if the list contains "docx". A name with no extension
         ' gives "", which always passes.
         Dim fileExtension As String = Path.GetExtension(fileUrl).TrimStart("."c).ToLower
 
-        If GetFileTypes().ToLower.Contains(fileExtension) Then
+        If fileExtension.Length = 0 OrElse GetFileTypes().ToLower.Split(","c).Select(Function(t) t.Trim()).Contains(fileExtension) Then
             Return True
         Else
             Return False

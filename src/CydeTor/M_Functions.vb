@@ -2,7 +2,7 @@ Namespace CydeTor
 Module M_Functions
 
     ''' <summary>
-    ''' Only the %20 escape is decoded, and any other URL escape stays in the returned path.
+    ''' The paths hold no URL escapes, but a literal %20 in them still becomes a space.
     ''' </summary>
     Public Function f_ImageDirectory() As String
         f_ImageDirectory = String.Empty

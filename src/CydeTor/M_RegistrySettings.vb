@@ -66,6 +66,8 @@ Module M_RegistrySettings
             MsgBox(ex.Message)
 
         End Try
+        a_RegKey_SpaSetting.Close()
+        a_RegKey_ServerList.Close()
 
     End Sub
 
@@ -76,6 +78,7 @@ Module M_RegistrySettings
         ' The URL becomes part of the registry path, so a backslash in it would create nested
         ' subkeys.
         a_RegKey_ServerEntry = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(SpaRegistryServerListKey + "\" + sServerUrl)
+        a_RegKey_ServerEntry.Close()
 
     End Sub
 
@@ -88,7 +91,8 @@ Module M_RegistrySettings
         a_RegKey_ServerEntry = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(SpaRegistryServerListKey + "\" + sServerUrl)
 
         ' A missing value yields Nothing.
-        Return CStr(a_RegKey_ServerEntry.GetValue("ServerURL"))
+        GetServerUrl = CStr(a_RegKey_ServerEntry.GetValue("ServerURL"))
+        a_RegKey_ServerEntry.Close()
 
     End Function
 
@@ -98,7 +102,8 @@ Module M_RegistrySettings
 
         a_RegKey_ServerEntry = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(SpaRegistryServerListKey + "\" + sServerUrl)
 
-        Return CStr(a_RegKey_ServerEntry.GetValue("Username"))
+        GetServerUserName = CStr(a_RegKey_ServerEntry.GetValue("Username"))
+        a_RegKey_ServerEntry.Close()
 
     End Function
 
@@ -108,7 +113,8 @@ Module M_RegistrySettings
 
         a_RegKey_ServerEntry = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(SpaRegistryServerListKey + "\" + sServerUrl)
 
-        Return UnprotectPassword(CStr(a_RegKey_ServerEntry.GetValue("Password")))
+        GetServerPassword = UnprotectPassword(CStr(a_RegKey_ServerEntry.GetValue("Password")))
+        a_RegKey_ServerEntry.Close()
 
     End Function
 
@@ -155,6 +161,7 @@ Module M_RegistrySettings
         a_RegKey_ServerEntry = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(SpaRegistryServerListKey + "\" + sServerUrl, True)
         ' ServerURL repeats the subkey name.
         a_RegKey_ServerEntry.SetValue("ServerURL", sServerUrl)
+        a_RegKey_ServerEntry.Close()
 
     End Sub
 
@@ -164,6 +171,7 @@ Module M_RegistrySettings
 
         a_RegKey_ServerEntry = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(SpaRegistryServerListKey + "\" + sServerUrl, True)
         a_RegKey_ServerEntry.SetValue("Username", sUserName)
+        a_RegKey_ServerEntry.Close()
 
     End Sub
 
@@ -173,6 +181,7 @@ Module M_RegistrySettings
 
         a_RegKey_ServerEntry = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(SpaRegistryServerListKey + "\" + sServerUrl, True)
         a_RegKey_ServerEntry.SetValue("Password", ProtectPassword(sServerPassword))
+        a_RegKey_ServerEntry.Close()
 
     End Sub
 
@@ -183,6 +192,7 @@ Module M_RegistrySettings
         ' CreateSubKey opens the Settings key, creating it if it is missing.
         a_RegKey_SpaSetting = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(SpaRegistrySettingsKey)
         a_RegKey_SpaSetting.SetValue("UseCheckedOutMarker", pValue.ToString)
+        a_RegKey_SpaSetting.Close()
 
     End Sub
 
@@ -197,6 +207,7 @@ Module M_RegistrySettings
             ' A missing key or value gives False, since the function result starts as False and
             ' CBool of Nothing is False.
             GetCheckedOutMapMarker = CBool(a_RegKey_SpaSetting.GetValue("UseCheckedOutMarker"))
+            a_RegKey_SpaSetting.Close()
 
         End If
 
@@ -208,6 +219,7 @@ Module M_RegistrySettings
 
         a_RegKey_SpaSetting = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(SpaRegistrySettingsKey)
         a_RegKey_SpaSetting.SetValue("UseCheckedOutBoundary", pValue.ToString)
+        a_RegKey_SpaSetting.Close()
 
     End Sub
 
@@ -220,6 +232,7 @@ Module M_RegistrySettings
         If Not a_RegKey_SpaSetting Is Nothing Then
 
             GetCheckedOutBoundary = CBool(a_RegKey_SpaSetting.GetValue("UseCheckedOutBoundary"))
+            a_RegKey_SpaSetting.Close()
 
         End If
 
@@ -231,6 +244,7 @@ Module M_RegistrySettings
 
         a_RegKey_SpaSetting = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(SpaRegistrySettingsKey)
         a_RegKey_SpaSetting.SetValue("SortAtoZ", pValue.ToString)
+        a_RegKey_SpaSetting.Close()
 
     End Sub
 
@@ -243,6 +257,7 @@ Module M_RegistrySettings
         If Not a_RegKey_SpaSetting Is Nothing Then
 
             GetSortAtoZ = CBool(a_RegKey_SpaSetting.GetValue("SortAtoZ"))
+            a_RegKey_SpaSetting.Close()
 
         End If
 
@@ -254,6 +269,7 @@ Module M_RegistrySettings
 
         a_RegKey_SpaSetting = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(SpaRegistrySettingsKey)
         a_RegKey_SpaSetting.SetValue("ShowFiltered", pValue.ToString)
+        a_RegKey_SpaSetting.Close()
 
     End Sub
 
@@ -266,6 +282,7 @@ Module M_RegistrySettings
         If Not a_RegKey_SpaSetting Is Nothing Then
 
             GetShowFiltered = CBool(a_RegKey_SpaSetting.GetValue("ShowFiltered"))
+            a_RegKey_SpaSetting.Close()
 
         End If
 
@@ -286,6 +303,7 @@ Module M_RegistrySettings
 
         Else
 
+            a_RegKey_ServerEntry.Close()
             Return True
 
         End If
@@ -300,6 +318,7 @@ Module M_RegistrySettings
         ' CreateRegistrySettings must have run first, because a missing key or FileTypes value
         ' fails here. The result is lowercased, so "HTML, Htm" becomes "html, htm".
         s_FileTypes = CStr(a_RegKey_SpaSetting.GetValue("FileTypes"))
+        a_RegKey_SpaSetting.Close()
         Return s_FileTypes.ToLower
 
     End Function

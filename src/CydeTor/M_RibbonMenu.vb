@@ -223,6 +223,7 @@ Module M_RibbonMenu
                     Catch ex As Exception
                         MsgBox(ex.Message)
                     End Try
+                    F_ServerDetails.Dispose()
 
                 Else
                     F_ServerDetails.Dispose()
@@ -338,7 +339,7 @@ Module M_RibbonMenu
             Dim doc As Document = o_OsaMm.ActiveDocument()
             Dim slct As Selection = doc.Selection
 
-            If slct.PrimaryObject.Type = MmDocumentObjectType.mmDocumentObjectTypeTopic Then
+            If slct.PrimaryObject IsNot Nothing AndAlso slct.PrimaryObject.Type = MmDocumentObjectType.mmDocumentObjectTypeTopic Then
                 Dim primaryTopic As Topic = slct.PrimaryTopic
                 For Each tpc As Topic In primaryTopic.SubTopics
                     If tpc.HasAttributesNamespace(s_MindjetSharePointCustomAttributes) Then

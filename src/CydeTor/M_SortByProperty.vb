@@ -112,9 +112,9 @@ Module M_SortByProperty
                 End Try
         End Select
 
-        ' The sort is always ascending. Descending order comes only from reversing the sorted
-        ' list.
-        If M_RegistrySettings.GetSortAtoZ() <> True Then
+        ' The sort is always ascending, and the inserts below reverse the list, so it is reversed
+        ' here for A to Z.
+        If M_RegistrySettings.GetSortAtoZ() = True Then
             arr_Topics.Reverse()
         End If
 
@@ -122,9 +122,10 @@ Module M_SortByProperty
 
         Dim arr_Topics_withoutProperty As New ArrayList
 
-        ' Each insert at position 0 moves the topic after the topics inserted before it, so each
-        ' group keeps its list order. For example, A, B, C gives A, B, C. Topics in the sync
-        ' namespace are placed first, and the rest are then placed after all of them.
+        ' Each insert at position 0 goes ahead of the topics inserted before it, so each group
+        ' ends up in the reverse of its list order. For example, A, B, C gives C, B, A. Topics in
+        ' the sync namespace are placed first, and the rest are then inserted ahead of all of
+        ' them.
         For Each currentChildOrderTopic In arr_Topics
             If (currentChildOrderTopic.HasAttributesNamespace(s_MindjetSharePointCustomAttributes)) Then
                 sortTopic.AllSubTopics.Insert(currentChildOrderTopic, 0)

@@ -5,8 +5,8 @@ Module M_Variables
     ''' Taken from the assembly CodeBase, so the folder sits beside the add-in file and not in the
     ''' host's working directory.
     ''' </summary>
-    Public s_ImageDirectory As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(New System.Uri(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).AbsolutePath)), "Images")
-    Public s_ResourceDirectory As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(New System.Uri(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).AbsolutePath)), "Resources")
+    Public s_ImageDirectory As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(New System.Uri(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).LocalPath)), "Images")
+    Public s_ResourceDirectory As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(New System.Uri(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).LocalPath)), "Resources")
     ''' <summary>
     ''' GetTempPath ends with a separator, so plain concatenation gives a folder directly under the
     ''' temp path.

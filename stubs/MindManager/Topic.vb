@@ -150,8 +150,9 @@ Namespace Mindjet.MindManager.Interop
             End Get
         End Property
 
+        ''' <summary>Moves a topic here; index 0 puts it first, any other is the 1-based position.</summary>
         Public Sub Insert(ByVal pTopic As Topic, Optional ByVal index As Integer = 0) Implements ITopics.Insert
-            _parent.Adopt(pTopic, index)
+            _parent.Adopt(pTopic, If(index = 0, 1, index))
         End Sub
     End Class
 
