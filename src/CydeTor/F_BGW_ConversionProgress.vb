@@ -6,13 +6,12 @@ Public Class F_BGW_ConversionProgress
 	''' </summary>
 	''' <param name="sender">The object which fired the event (Background Worker)</param>
 	''' <param name="e">The arguments accompanying the event. Including the work to do</param>
-	Private Sub bgw_DoWOrk(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+	Private Sub bgw_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 		Dim iLoop As Integer = 0
 		Dim objTopic As Mindjet.MindManager.Interop.Topic = Nothing
 		Dim HL_Count As Integer = 0
 		Dim mmDoc As Mindjet.MindManager.Interop.Document
 		mmDoc = Connect.o_OsaMm.ActiveDocument
-		objTopic = mmDoc.Selection.PrimaryTopic
 		Dim tSelectionTopics As Mindjet.MindManager.Interop.Selection = mmDoc.Selection
 		' An empty selection cancels without touching any topic.
 		If tSelectionTopics.Count > 0 Then
@@ -57,28 +56,17 @@ Public Class F_BGW_ConversionProgress
 								Try
 									' The server type flag picks the download routine; both must
 									' leave the file at filePath for the shared Add below.
+									' A failed download reaches the Catch below.
 									If bool_ServerIsOffice365 = True Then
-										Try
-											' Download errors are passed on here and below, so the
-											' outer Catch is reached from a failed download too.
-											DownloadFile(fileUrl)
-
-										Catch ex_Office365 As Exception
-											Throw
-										End Try
+										DownloadFile(fileUrl)
 									ElseIf bool_ServerIsOffice365 = False Then
-										Try
-											DownloadOnPremiseFile(fileUrl)
-										Catch ex_OnPremise As Exception
-											Throw
-										End Try
+										DownloadOnPremiseFile(fileUrl)
 									End If
 									'ADDING THE FILE TO ATTACHMENTS IS THE SAME FOR BOTH ON PREM AND OFFICE365.
 									objTopic.Attachments.Add(filePath)
 									BackgroundWorker1.ReportProgress(0)
 								Catch ex As Exception
-									If MsgBox("There was a problem connecting to the SharePoint server!" & vbNewLine & "Please check the Topics in the selection belong to the correct SharePoint server type (On-premise/Office 365) and try again.", vbSystemModal, "SharePoint Accelerator Connection Error!") = vbOK Then
-									End If
+									MsgBox("There was a problem connecting to the SharePoint server!" & vbNewLine & "Please check the Topics in the selection belong to the correct SharePoint server type (On-premise/Office 365) and try again.", vbSystemModal, "SharePoint Accelerator Connection Error!")
 									e.Cancel = True
 									Exit Sub
 								End Try
@@ -136,9 +124,9 @@ Public Class F_BGW_ConversionProgress
 	''' <summary>
 	''' When the user clicks the 'x' to close the form, we need to cancel the backgroundwork
 	''' </summary>
-	''' <param name="sender">The object which fired the event (Cancel button)</param>
+	''' <param name="sender">The object which fired the event (the form)</param>
 	''' <param name="e">The arguments accompanying the event.</param>
-	Private Sub cancelAsyncButton_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles MyBase.FormClosing
+	Private Sub F_BGW_ConversionProgress_FormClosing(ByVal sender As System.Object, ByVal e As EventArgs) Handles MyBase.FormClosing
 		If BackgroundWorker1.WorkerSupportsCancellation = True Then
 			' Cancel the asynchronous operation.
 			BackgroundWorker1.CancelAsync()
@@ -149,7 +137,7 @@ Public Class F_BGW_ConversionProgress
 
 #Region "PERFORMS work if the background worker is not busy or if it can handle more tasks"
 	''' <summary>
-	''' Repeate the background work, assuming the form has not yet been shutdown.
+	''' Lets the worker be cancelled and report its progress.
 	''' </summary>
 	Public Sub New()
 
@@ -176,7 +164,7 @@ Public Class F_BGW_ConversionProgress
 
 	Private _myAnimator As FormAnimator = New FormAnimator(Me, FormAnimator.AnimationMethod.Slide, FormAnimator.AnimationDirection.Down, FormAnimator.AnimationDirection.Up, 250)
 
-	Private Sub ButtonAdv1_Click(sender As System.Object, e As System.EventArgs) Handles btnProgress.Click
+	Private Sub btnProgress_Click(sender As System.Object, e As System.EventArgs) Handles btnProgress.Click
 		' While the button still reads "Please Wait", a click cancels rather than accepts.
 		If btnProgress.Text = "Please Wait" Then
 			Me.DialogResult = Windows.Forms.DialogResult.Cancel
