@@ -17,7 +17,7 @@ Module M_Conversion
     Private ReadOnly Property SecurePassword() As SecureString
         Get
             If _password Is Nothing Then
-                _password = GetPasswordFromConsoleInput(s_Password)
+                _password = ToSecureString(s_Password)
             End If
             Return _password
         End Get
@@ -31,22 +31,18 @@ Module M_Conversion
     ''' space, so "My%20File.docx" is saved as "My File.docx". Errors are passed on to the caller.
     ''' </summary>
     Public Sub DownloadFile(ByRef fileUrl As String)
-        Try
-            Using sourceStream As Stream = GetFile()
-                Dim fileName As String = Path.GetFileName(fileUrl)
-                filePath = Path.Combine(s_DefaultTempFolder, fileName)
-                filePath = filePath.Replace("%20", " ")
-                Using outputStream As FileStream = System.IO.File.Create(filePath, CInt(sourceStream.Length))
-                    Dim bytesInStream As Byte() = New Byte(CInt(sourceStream.Length - 1)) {}
-                    ' A single Read is enough because GetFile returns a MemoryStream holding the
-                    ' whole file.
-                    sourceStream.Read(bytesInStream, 0, bytesInStream.Length)
-                    outputStream.Write(bytesInStream, 0, bytesInStream.Length)
-                End Using
+        Using sourceStream As Stream = GetFile()
+            Dim fileName As String = Path.GetFileName(fileUrl)
+            filePath = Path.Combine(s_DefaultTempFolder, fileName)
+            filePath = filePath.Replace("%20", " ")
+            Using outputStream As FileStream = System.IO.File.Create(filePath, CInt(sourceStream.Length))
+                Dim bytesInStream As Byte() = New Byte(CInt(sourceStream.Length - 1)) {}
+                ' A single Read is enough because GetFile returns a MemoryStream holding the
+                ' whole file.
+                sourceStream.Read(bytesInStream, 0, bytesInStream.Length)
+                outputStream.Write(bytesInStream, 0, bytesInStream.Length)
             End Using
-        Catch ex As Exception
-            Throw
-        End Try
+        End Using
     End Sub
 
     Public Sub DownloadOnPremiseFile(ByRef fileUrl As String)
@@ -54,12 +50,7 @@ Module M_Conversion
         Dim _FileName As String = Path.GetFileName(fileUrl)
         filePath = Path.Combine(s_DefaultTempFolder, _FileName)
 
-        Try
-            myWebClient.DownloadFile(fileUrl, filePath)
-
-        Catch ex As Exception
-            Throw
-        End Try
+        myWebClient.DownloadFile(fileUrl, filePath)
     End Sub
 
     ''' <summary>
@@ -69,8 +60,8 @@ Module M_Conversion
     Public Function GetFile() As Stream
         Dim spFile As Microsoft.SharePoint.Client.File
         Dim serverRegex As New System.Text.RegularExpressions.Regex(s_ServerURL, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-        Dim str As String = serverRegex.Replace(fileUrl, String.Empty)
-        Dim fileServerRelUrl As String = CombineUrl(spWeb.ServerRelativeUrl, str)
+        Dim siteRelativeUrl As String = serverRegex.Replace(fileUrl, String.Empty)
+        Dim fileServerRelUrl As String = CombineUrl(spWeb.ServerRelativeUrl, siteRelativeUrl)
         spFile = spWeb.GetFileByServerRelativeUrl(fileServerRelUrl)
         spClientContext.Load(spFile)
         ' Nothing is fetched until ExecuteQuery runs, so streamResult.Value is empty before that.
@@ -130,22 +121,19 @@ Module M_Conversion
 
         Using ms As New MemoryStream()
 
-            Dim read As Integer
+            Dim read As Integer = input.Read(buffer, 0, buffer.Length)
 
-            While (InlineAssignHelper(read, input.Read(buffer, 0, buffer.Length))) > 0
+            While read > 0
                 ms.Write(buffer, 0, read)
+                read = input.Read(buffer, 0, buffer.Length)
             End While
 
             Return New MemoryStream(ms.ToArray())
 
         End Using
     End Function
-    Private Function InlineAssignHelper(Of T)(ByRef target As T, ByVal value As T) As T
-        target = value
-        Return value
-    End Function
-    Private Function GetPasswordFromConsoleInput(password As String) As SecureString
-        'Get password characters from password string and create new secure string object
+    Private Function ToSecureString(password As String) As SecureString
+        ' Copies the password's characters into a new secure string.
         Dim pwd As New SecureString
         For Each c As Char In password.ToCharArray()
             pwd.AppendChar(c)
