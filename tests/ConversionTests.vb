@@ -26,7 +26,7 @@ Public Class ConversionTests
     Private Sub AnswerLogin(ByVal seenUrls As List(Of String), Optional ByVal ok As Boolean = True)
         WhenShown(Of CydeTor.F_ServerLogin)(
             Sub(login)
-                seenUrls.Add(login.Label4.Text)
+                seenUrls.Add(login.lblServerUrl.Text)
                 login.txtUsername.Text = "alice"
                 login.txtPassword.Text = "s3cret"
                 Call If(ok, login.btnOK, login.btnCancel).PerformClick()

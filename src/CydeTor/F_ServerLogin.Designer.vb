@@ -25,7 +25,7 @@ Partial Class F_ServerLogin
     Private Sub InitializeComponent()
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.Label3 = New System.Windows.Forms.Label()
-        Me.Label4 = New System.Windows.Forms.Label()
+        Me.lblServerUrl = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.txtUsername = New System.Windows.Forms.TextBox()
         Me.Label2 = New System.Windows.Forms.Label()
@@ -40,7 +40,7 @@ Partial Class F_ServerLogin
         Me.Panel1.BackColor = System.Drawing.SystemColors.Info
         Me.Panel1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.Panel1.Controls.Add(Me.Label3)
-        Me.Panel1.Controls.Add(Me.Label4)
+        Me.Panel1.Controls.Add(Me.lblServerUrl)
         Me.Panel1.Controls.Add(Me.Label1)
         Me.Panel1.Controls.Add(Me.txtUsername)
         Me.Panel1.Controls.Add(Me.Label2)
@@ -61,12 +61,12 @@ Partial Class F_ServerLogin
         Me.Label3.Text = "Enter your SharePoint user name and password"
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label4
+        'lblServerUrl
         '
-        Me.Label4.AutoEllipsis = True
-        Me.Label4.Location = New System.Drawing.Point(11, 33)
-        Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(264, 20)
+        Me.lblServerUrl.AutoEllipsis = True
+        Me.lblServerUrl.Location = New System.Drawing.Point(11, 33)
+        Me.lblServerUrl.Name = "lblServerUrl"
+        Me.lblServerUrl.Size = New System.Drawing.Size(264, 20)
         '
         'Label1
         '
@@ -142,7 +142,7 @@ Partial Class F_ServerLogin
     End Sub
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblServerUrl As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents txtUsername As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label

@@ -6,7 +6,7 @@ Module M_RibbonMenu
 
 
     ' MenuBar capture object
-    Private o_RibbonTab As ribbonTab = Nothing
+    Private o_RibbonTab As RibbonTab = Nothing
     Private o_RibbonGroup As RibbonGroup = Nothing
     Private o_Control As Control = Nothing
 
@@ -27,14 +27,14 @@ Module M_RibbonMenu
 
     Public Sub CreateRibbonMenuItems()
         ' Find the Advanced tab
-        For Each tab As ribbonTab In o_OsaMm.Ribbon.Tabs
+        For Each tab As RibbonTab In o_OsaMm.Ribbon.Tabs
             If tab.Uri = "http://www.mindjet.com/MindManager/Ribbon/2007/AdvancedTab" Then
                 o_RibbonTab = tab
                 Exit For
             End If
         Next
 
-        ' Find the Web Data Group
+        ' Find the Queries Group
         For Each group As RibbonGroup In o_RibbonTab.Groups
             If group.Uri = "http://www.mindjet.com/MindManager/Ribbon/2007/QueriesGroup" Then
                 o_RibbonGroup = group
@@ -42,7 +42,7 @@ Module M_RibbonMenu
             End If
         Next
 
-        ' Find the SharePoint Menu in the WebData Group
+        ' Find the SharePoint Menu in the Queries Group
         For Each ctl As Control In o_RibbonGroup.GroupControls
             If ctl.Caption = "SharePoint" Then
                 o_Control = ctl
@@ -180,10 +180,10 @@ Module M_RibbonMenu
                 Dim tmpPassword As String = GetServerPassword(s_ServerURL)
 
 
-                Dim _crytpo As New C_Simple3Des("ENCRYPTION_KEY_PLACEHOLDER")
+                Dim crypto As New C_Simple3Des("ENCRYPTION_KEY_PLACEHOLDER")
                 Dim sDecryptedPassword As String = String.Empty
                 Try
-                    sDecryptedPassword = _crytpo.DecryptData(tmpPassword)
+                    sDecryptedPassword = crypto.DecryptData(tmpPassword)
                 Catch ex As System.Security.Cryptography.CryptographicException
                     MsgBox("The data could not be decrypted with the password.")
                 End Try
@@ -199,7 +199,7 @@ Module M_RibbonMenu
             Else
                 Dim F_ServerDetails As New F_ServerLogin
                 F_ServerDetails.Text = "Login to SharePoint Server"
-                F_ServerDetails.Label4.Text = s_ServerURL
+                F_ServerDetails.lblServerUrl.Text = s_ServerURL
 
                 If F_ServerDetails.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     If CheckServerEntryExists(s_ServerURL) = False Then
@@ -213,8 +213,8 @@ Module M_RibbonMenu
 
 
                     Dim sEncryptedPassword As String
-                    Dim _crytpo As New C_Simple3Des("ENCRYPTION_KEY_PLACEHOLDER")
-                    sEncryptedPassword = _crytpo.EncryptData(s_Password)
+                    Dim crypto As New C_Simple3Des("ENCRYPTION_KEY_PLACEHOLDER")
+                    sEncryptedPassword = crypto.EncryptData(s_Password)
 
                     SetServerPassword(s_ServerURL, sEncryptedPassword)
 
@@ -256,10 +256,9 @@ Module M_RibbonMenu
         Dim doc As Document = o_OsaMm.ActiveDocument()
         Dim markerGroupName As String = "SharePoint Accelerator"
 
-        If DoesMarkerGroupExist(markerGroupName, doc) = True Then
-        Else
+        If Not DoesMarkerGroupExist(markerGroupName, doc) Then
             Try
-                CreateMainOLMMarkerGroup(doc)
+                CreateMarkerGroup(doc)
             Catch ex As Exception
                 MsgBox(ex.Message)
             End Try
@@ -307,7 +306,7 @@ Module M_RibbonMenu
         Next
     End Sub
 
-    Private Sub CreateMainOLMMarkerGroup(ByRef mDocument As Document)
+    Private Sub CreateMarkerGroup(ByRef mDocument As Document)
         Dim mmg As MapMarkerGroup = mDocument.MapMarkerGroups.AddIconMarkerGroup("SharePoint Accelerator")
         mmg.MutuallyExclusive = True
 
