@@ -131,11 +131,7 @@ Module M_CompareProperties
                         yInteger = 99999999
                     End If
 
-                    Dim CompareValue As Integer
-
-                    CompareValue = xInteger.CompareTo(yInteger)
-
-                    Return CompareValue
+                    Return xInteger.CompareTo(yInteger)
 
                 Case TopicPropertyCompareType.RealType
                     Dim xReal As Double : Dim yReal As Double
@@ -167,11 +163,7 @@ Module M_CompareProperties
                         yReal = 99999999
                     End If
 
-                    Dim CompareValue As Integer
-
-                    CompareValue = xReal.CompareTo(yReal)
-
-                    Return CompareValue
+                    Return xReal.CompareTo(yReal)
 
                 Case TopicPropertyCompareType.DateType
                     Dim xDate As Date : Dim yDate As Date
@@ -202,11 +194,7 @@ Module M_CompareProperties
                         yDate = New Date(2200, 1, 1)
                     End If
 
-                    Dim CompareValue As Integer
-
-                    CompareValue = xDate.CompareTo(yDate)
-
-                    Return CompareValue
+                    Return xDate.CompareTo(yDate)
 
                 Case TopicPropertyCompareType.DateTimeType
                     Dim xDateTime As Date : Dim yDateTime As Date
@@ -237,11 +225,7 @@ Module M_CompareProperties
                         yDateTime = New Date(2200, 1, 1)
                     End If
 
-                    Dim CompareValue As Integer
-
-                    CompareValue = xDateTime.CompareTo(yDateTime)
-
-                    Return CompareValue
+                    Return xDateTime.CompareTo(yDateTime)
 
                 Case TopicPropertyCompareType.TimeType
                     Dim xTime As Date : Dim yTime As Date
@@ -273,11 +257,7 @@ Module M_CompareProperties
                         yTime = New Date(2200, 1, 1)
                     End If
 
-                    Dim CompareValue As Integer
-
-                    CompareValue = xTime.CompareTo(yTime)
-
-                    Return CompareValue
+                    Return xTime.CompareTo(yTime)
 
                 Case TopicPropertyCompareType.PercentageType
                     Dim xPercentage As Double : Dim yPercentage As Double
@@ -308,11 +288,7 @@ Module M_CompareProperties
                         yPercentage = 101
                     End If
 
-                    Dim CompareValue As Integer
-
-                    CompareValue = xPercentage.CompareTo(yPercentage)
-
-                    Return CompareValue
+                    Return xPercentage.CompareTo(yPercentage)
 
                 Case TopicPropertyCompareType.CurrencyType
                     Dim xCurrency As Double : Dim yCurrency As Double
@@ -343,11 +319,7 @@ Module M_CompareProperties
                         yCurrency = 9999999999
                     End If
 
-                    Dim CompareValue As Integer
-
-                    CompareValue = xCurrency.CompareTo(yCurrency)
-
-                    Return CompareValue
+                    Return xCurrency.CompareTo(yCurrency)
 
                 Case TopicPropertyCompareType.BooleanType
                     ' Yes/no values are compared as display text, so the order is alphabetical by
