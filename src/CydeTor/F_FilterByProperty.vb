@@ -33,7 +33,6 @@ Public Class F_FilterByProperty
 
         With Connect.o_OsaMm.ActiveDocument
 
-            Dim o_SelectedTopic As Mindjet.MindManager.Interop.Topic = .Selection.PrimaryTopic
             Dim o_CurrTopicCustomProperty As Mindjet.MindManager.Interop.CustomProperty
 
 
@@ -62,7 +61,6 @@ Public Class F_FilterByProperty
 
         With Connect.o_OsaMm.ActiveDocument
 
-            Dim o_SelectedTopic As Mindjet.MindManager.Interop.Topic = .Selection.PrimaryTopic
             Dim o_CurrTopic As Mindjet.MindManager.Interop.Topic
             Dim o_CurrTopicCustomProperty As Mindjet.MindManager.Interop.CustomProperty
 

@@ -13,7 +13,7 @@ Module M_FilterByProperty
 
         ' Both arrays are 1-based because the counter is incremented before each ReDim, so index 0
         ' stays unused and the loops run from 1 to i_ArrayCounter.
-        Dim arr_PopTop() As Mindjet.MindManager.Interop.Topic
+        Dim arr_Topics() As Mindjet.MindManager.Interop.Topic
         Dim arr_boolFiltered() As Boolean
         Dim i_ArrayCounter As Integer
         Dim i_Counter As Integer
@@ -25,8 +25,8 @@ Module M_FilterByProperty
         For Each topic In Connect.o_OsaMm.ActiveDocument.Range(Mindjet.MindManager.Interop.MmRange.mmRangeAllTopics, True)
             If Not (topic.IsCentralTopic) Then
                 i_ArrayCounter = i_ArrayCounter + 1
-                ReDim Preserve arr_PopTop(i_ArrayCounter)
-                arr_PopTop(i_ArrayCounter) = topic
+                ReDim Preserve arr_Topics(i_ArrayCounter)
+                arr_Topics(i_ArrayCounter) = topic
                 ' Create an array to track the filter status of the topic.
                 ReDim Preserve arr_boolFiltered(i_ArrayCounter)
                 If topic.DataContainer.DataContainerType = Mindjet.MindManager.Interop.MmDataContainerType.mmDataContainerTypeCustomProperties Then
@@ -78,7 +78,7 @@ Module M_FilterByProperty
 
         ' Set topic filter
         For i_Counter = 1 To i_ArrayCounter
-            arr_PopTop(i_Counter).Filtered = arr_boolFiltered(i_Counter)
+            arr_Topics(i_Counter).Filtered = arr_boolFiltered(i_Counter)
         Next i_Counter
 
         ' The selection is cleared here and rebuilt below, so it ends up holding only the
@@ -88,7 +88,7 @@ Module M_FilterByProperty
         ' Ensure that any topic not set to filter is in viewing mode.
         For i_Counter = 1 To i_ArrayCounter
             If arr_boolFiltered(i_Counter) = False Then
-                topic = arr_PopTop(i_Counter)
+                topic = arr_Topics(i_Counter)
                 ' Walks up to the nearest main, floating or central topic, expanding and
                 ' unfiltering each ancestor so the visible topic is not hidden beneath it.
                 Do While topic.IsCentralTopic = False And topic.IsMainTopic = False And topic.IsFloatingTopic = False
@@ -97,7 +97,7 @@ Module M_FilterByProperty
                     '###### This does not work when an ancestor topic is filtered.
                     topic.Filtered = False
                 Loop
-                Connect.o_OsaMm.ActiveDocument.Selection.Add(arr_PopTop(i_Counter))
+                Connect.o_OsaMm.ActiveDocument.Selection.Add(arr_Topics(i_Counter))
             End If
         Next
 

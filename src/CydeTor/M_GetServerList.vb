@@ -20,8 +20,6 @@ Module M_GetServerList
 
             If topic.HasAttributesNamespace(M_Variables.s_MindjetSharePointCustomAttributes) Then
 
-                s_ItemUrl = String.Empty
-
                 s_ItemUrl = topic(M_Variables.s_MindjetSharePointCustomAttributes). _
                     GetAttributeValue("ItemURL")
 

@@ -12,23 +12,22 @@ Module M_SortByProperty
     ''' </summary>
     Public s_Property As String = String.Empty
 
-    Public Sub SortByPropertyMain(ByVal PropertyX As String)
+    Public Sub SortByPropertyMain(ByVal propertyName As String)
 
-        s_Property = PropertyX
+        s_Property = propertyName
 
         Dim oDocument As Document = Connect.o_OsaMm.ActiveDocument
         ' With no primary topic selected, nothing is sorted.
         Dim oTopic As Topic = oDocument.Selection.PrimaryTopic
 
         If oTopic IsNot Nothing Then
-            sortPropertyName(oTopic)
+            SortSubTopicsByProperty(oTopic)
         End If
 
     End Sub
 
-    Public Sub sortPropertyName(ByVal sortTopic As Mindjet.MindManager.Interop.Topic)
+    Public Sub SortSubTopicsByProperty(ByVal sortTopic As Mindjet.MindManager.Interop.Topic)
 
-        Dim oDocument As Document = Connect.o_OsaMm.ActiveDocument
         Dim t As Topic
         Dim arr_Topics As New ArrayList
         Dim oPropertyType As MmCustomPropertyFormatType
