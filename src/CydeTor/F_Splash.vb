@@ -122,8 +122,8 @@ Public Class F_Splash
     End Sub
 
     Private Sub p_ConsumeF1Key (ByRef oKeyEventArgs As KeyEventArgs)
-        ' Key value 112 is F1. KeyPreview lets the form see it before the focused control does.
-        If oKeyEventArgs.KeyValue = 112 Then
+        ' KeyPreview lets the form see F1 before the focused control does.
+        If oKeyEventArgs.KeyCode = Keys.F1 Then
             oKeyEventArgs.Handled = True
             p_MyHelp ()
         End If

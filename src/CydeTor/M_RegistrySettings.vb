@@ -22,7 +22,7 @@ Module M_RegistrySettings
     '   a) 'Sharepoint Accelerator'
     '   b) 'Filetypes' and its value
     '   c) 'UseCheckedOutMarker' and its value
-    '   d) 'UseCheckedOutBoundry' and it's value
+    '   d) 'UseCheckedOutBoundary' and its value
     '
     '*********************************************************************
     Public Sub CreateRegistrySettings()
@@ -41,7 +41,7 @@ Module M_RegistrySettings
             If a_RegKey_SpaSetting.GetValue("FileTypes") Is Nothing Then
                 a_RegKey_SpaSetting.SetValue("FileTypes", "html, htm, css", Microsoft.Win32.RegistryValueKind.String)
             End If
-            ' Creates a value for a checked out object boundry if it doesn't exist.
+            ' Creates a value for a checked out object boundary if it doesn't exist.
             If a_RegKey_SpaSetting.GetValue("UseCheckedOutBoundary") Is Nothing Then
                 a_RegKey_SpaSetting.SetValue("UseCheckedOutBoundary", "True", Microsoft.Win32.RegistryValueKind.String)
             End If
